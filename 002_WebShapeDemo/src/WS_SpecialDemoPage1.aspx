@@ -5,7 +5,7 @@
 	</head>
 	<body>
 		<form id="Form1" method="post" runat="server">
-			<VBT:WEBSHAPE runat="server" PolyNumberOfSides="5" ShapeType="Oval" Filled="True" FillColor1="LimeGreen" FillColor2="Gold" BorderThickness="4" LineAngleType="IncreasingUpward" id="WebShape1" style="Z-INDEX: 101; LEFT: 64px; POSITION: absolute; TOP: 176px"></VBT:WEBSHAPE>
+			<VBT:WEBSHAPE runat="server" PolyNumberOfSides="5" ShapeType="Ellipse" Filled="True" FillColor1="LimeGreen" FillColor2="Gold" BorderThickness="4" LineAngleType="AngledUp" id="WebShape1" style="Z-INDEX: 101; LEFT: 64px; POSITION: absolute; TOP: 176px"></VBT:WEBSHAPE>
 		</form>
 	</body>
 </html>

@@ -1412,7 +1412,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
     ''' <summary>
     ''' checkStart and checkEnd pick which end to handle. addSlash adds a slash when there is none,
     ''' or removes one when it is False. Only one character is removed, so "//a" becomes "/a".
-    ''' Design time adds backslashes for file paths, and run time adds forward slashes.
+    ''' Design time adds the file system's separator for file paths, and run time adds forward slashes.
     ''' </summary>
     Private Function FormatPath(ByVal pathToFormat As String, ByVal checkStart As Boolean, ByVal checkEnd As Boolean, ByVal addSlash As Boolean) As String
 
@@ -1430,8 +1430,8 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                 'Add Slash if necessary
                 If checkEnd AndAlso Not newPath.EndsWith("/") AndAlso Not newPath.EndsWith("\") Then
                     If c_inDesignMode Then
-                        'add backslashes
-                        newPath = newPath & "\"
+                        'add the file system's separator
+                        newPath = newPath & Path.DirectorySeparatorChar
                     Else
                         'add forward slashes
                         newPath = newPath & "/"
@@ -1441,8 +1441,8 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                 If checkStart Then
                     If Not newPath.StartsWith("/") AndAlso Not newPath.StartsWith("\") Then
                         If c_inDesignMode Then
-                            'add backslash
-                            newPath = newPath.Insert(0, "\")
+                            'add the file system's separator
+                            newPath = newPath.Insert(0, Path.DirectorySeparatorChar)
                         Else
                             'add forward slash
                             newPath = newPath.Insert(0, "/")

@@ -1,0 +1,1 @@
+<%@ Application Inherits="WebShape_Demo.Global" Language="VB" %>
