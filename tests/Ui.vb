@@ -12,7 +12,8 @@ Friend Module Ui
                 For Each shown As Form In Application.OpenForms
                     If shown.Visible AndAlso shown.Text = title Then
                         waiter.Stop()
-                        reply(shown)
+                        ' Run from the message queue, not inside the timer's tick.
+                        shown.BeginInvoke(reply, shown)
                         Return
                     End If
                 Next
@@ -56,5 +57,27 @@ Friend Module Ui
         control.DrawToBitmap(picture, New Rectangle(Point.Empty, control.Size))
         Return picture
     End Function
+
+    ''' <summary>
+    ''' Clicks the control with the pointer, then clicks item (0 for the first) of the context menu
+    ''' that the click opens below it, through xdotool. Mono's menu rows are 19 pixels high at the
+    ''' default font.
+    ''' </summary>
+    Friend Sub ChooseFromMenu(ByVal owner As Control, ByVal item As Integer)
+        Dim centre As Point = owner.PointToScreen(New Point(owner.Width \ 2, owner.Height \ 2))
+        Dim row As Point = owner.PointToScreen(New Point(8, owner.Height + 8 + 19 * item))
+        Dim user As New Threading.Thread(
+            Sub()
+                Threading.Thread.Sleep(300)
+                Process.Start("xdotool", "mousemove " & centre.X & " " & centre.Y & " click 1 sleep 1 mousemove " &
+                              row.X & " " & row.Y & " sleep 0.3 click 1").WaitForExit()
+            End Sub)
+        user.Start()
+        While user.IsAlive
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Application.DoEvents()
+    End Sub
 
 End Module

@@ -10,6 +10,10 @@ Partial Friend Class ShapeEditor
     Private c_lineRegionAddLengthAtStart As Integer
     Private c_lineRegionAddLengthAtEnd As Integer
     Private c_lineRegionWiden As Integer
+    ''' <summary>
+    ''' The texture box whose Browse button opened GraphicMenu.
+    ''' </summary>
+    Private c_textureBoxId As TextBox
 
     ''' <summary>
     ''' The Image tab holds WebShape's image file settings, which a Shape does not have.
@@ -83,5 +87,39 @@ Partial Friend Class ShapeEditor
         If imageId Is Nothing Then Return ""
         Return imageId.GetType().Name & " " & imageId.Width & " x " & imageId.Height
     End Function
+
+    ''' <summary>
+    ''' Shape's textures are images: Browse offers GraphicMenu, to load one from a file or clear it.
+    ''' </summary>
+    Private Sub TextureBrowseBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BorderTextureImageBrowseBtn.Click, FillTextureImageBrowseBtn.Click
+        If sender Is BorderTextureImageBrowseBtn Then
+            c_textureBoxId = BorderTextureImageBox
+        Else
+            c_textureBoxId = FillTextureImageBox
+        End If
+        GraphicMenu.Show(sender, New Point(0, sender.Height))
+    End Sub
+
+    Private Sub EditImageMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EditImageMenuItem.Click
+        Dim fileDlg As New OpenFileDialog
+        fileDlg.Title = "Choose Graphic"
+        fileDlg.Filter = "Image files (*.bmp;*.gif;*.jpg;*.jpeg;*.png;*.ico)|*.bmp;*.gif;*.jpg;*.jpeg;*.png;*.ico|All files (*.*)|*.*"
+        If fileDlg.ShowDialog() = DialogResult.OK Then
+            SetTexture(Image.FromFile(fileDlg.FileName))
+            c_textureBoxId.Text = IO.Path.GetFileName(fileDlg.FileName)
+        End If
+    End Sub
+
+    Private Sub ClearImageMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearImageMenuItem.Click
+        SetTexture(Nothing)
+    End Sub
+
+    Private Sub SetTexture(ByVal imageId As Image)
+        If c_textureBoxId Is BorderTextureImageBox Then
+            BorderTextureImage = imageId
+        Else
+            FillTextureImage = imageId
+        End If
+    End Sub
 
 End Class

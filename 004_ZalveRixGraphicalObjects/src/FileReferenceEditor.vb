@@ -111,7 +111,7 @@ Public Class FileReferenceEditor
         Dim fileRef As String = FileRefText.Text
         Dim errProv As ErrorProvider = ErrorProvider1
 
-        If fileRef = "" OrElse fileRef.IndexOf("http:") = 0 OrElse fileRef.IndexOf(":") = -1 Then
+        If IsFileReference(fileRef) Then
             ' A relative file reference or an http reference.
             errProv.SetError(FileRefText, "")
         Else
@@ -120,6 +120,13 @@ Public Class FileReferenceEditor
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' A file reference is empty, an http address, or a relative path and file.
+    ''' </summary>
+    Friend Shared Function IsFileReference(ByVal fileRef As String) As Boolean
+        Return fileRef = "" OrElse fileRef.IndexOf("http:") = 0 OrElse fileRef.IndexOf(":") = -1
+    End Function
 
     ' The Reference property is the relative path and file name
     Public Property FileReference() As String

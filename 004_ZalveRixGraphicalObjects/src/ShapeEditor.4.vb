@@ -257,4 +257,92 @@ Partial Friend Class ShapeEditor
         ToolTip1.SetToolTip(colorLabelId, c_colorToolTip & Value.ToString)
     End Sub
 
+#Region " Event Handlers "
+
+    Private Const c_helpTopic As String = "Shape Editor"
+
+    Private Sub OKBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OKBtn.Click
+        Dim errorstring As String = ""
+        ' The concatenation is empty only when none of the checked controls has an error set.
+        For Each checkedControl As Control In New Control() {BorderGradientAngleBox, BorderGradientSweepAngleBox, FillGradientAngleBox, FillGradientSweepAngleBox, BorderThicknessBox, PolyNumberOfSidesBox, BorderTextureImageBox, FillTextureImageBox, BackgroundImageBox}
+            errorstring &= ErrorProvider1.GetError(checkedControl)
+        Next
+        If errorstring = "" Then
+            DialogResult = System.Windows.Forms.DialogResult.OK
+            Close()
+        Else
+            MessageBox.Show("Please correct validation errors before proceeding.", "Errors", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+    End Sub
+
+    Private Sub CancelBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelBtn.Click
+        DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Close()
+    End Sub
+
+    Private Sub HelpBtn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpBtn.Click
+        ShowHelp(c_helpTopic, Me, True)
+    End Sub
+
+    Private Sub ShapeEditor_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+        If e.KeyCode = Keys.F1 Then
+            ShowHelp(c_helpTopic, Me, True)
+        End If
+    End Sub
+
+    Private Sub ColorBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FillColor1Box.Click, FillColor2Box.Click, BorderColor1Box.Click, BorderColor2Box.Click, BackgroundColorBox.Click
+        c_colorLabelId = CType(sender, Label)
+        ColorAdjustmentContextMenu.Show(c_colorLabelId, New Point(0, c_colorLabelId.Height))
+    End Sub
+
+    Private Sub EditColorDialogMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EditColorDialogMenuItem.Click
+        If colorDialogId Is Nothing Then colorDialogId = New ColorDialog
+        colorDialogId.Color = c_colorLabelId.BackColor
+        If colorDialogId.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            SetColor(c_colorLabelId, colorDialogId.Color)
+        End If
+    End Sub
+
+    Private Sub EditColorRGBHexMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles EditColorRGBHexMenuItem.Click
+        Dim colorEditor As New TransparentColorEditor
+        colorEditor.CurrentColor = c_colorLabelId.BackColor
+        If colorEditor.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            SetColor(c_colorLabelId, colorEditor.CurrentColor)
+        End If
+    End Sub
+
+    Private Sub SetToColorTransparentMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetToColorTransparentMenuItem.Click
+        SetColor(c_colorLabelId, Color.Transparent)
+    End Sub
+
+    ' The ranges are those of the shapes' property descriptions and setters.
+    Private Sub GradientAngleBox_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles BorderGradientAngleBox.Validating, FillGradientAngleBox.Validating
+        CheckNumber(sender, "The angle must be a number.", Function(n) True)
+    End Sub
+
+    Private Sub GradientSweepAngleBox_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles BorderGradientSweepAngleBox.Validating, FillGradientSweepAngleBox.Validating
+        CheckNumber(sender, "The sweep angle must be a number other than zero.", Function(n) n <> 0)
+    End Sub
+
+    Private Sub BorderThicknessBox_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles BorderThicknessBox.Validating
+        CheckNumber(sender, "The border width must be a whole number from 0 to 99.", Function(n) n >= 0 AndAlso n <= 99 AndAlso n = Math.Floor(n))
+    End Sub
+
+    Private Sub PolyNumberOfSidesBox_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles PolyNumberOfSidesBox.Validating
+        CheckNumber(sender, "The number of sides must be a whole number from 3 to 10.", Function(n) n >= 3 AndAlso n <= 10 AndAlso n = Math.Floor(n))
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' Checks the box's typed text, before the box commits it, against the rule.
+    ''' </summary>
+    Private Sub CheckNumber(ByVal boxId As NumericUpDown, ByVal message As String, ByVal rule As Func(Of Decimal, Boolean))
+        If IsNumeric(boxId.Text) AndAlso rule(CDec(boxId.Text)) Then
+            ErrorProvider1.SetError(boxId, "")
+        Else
+            ErrorProvider1.SetError(boxId, message)
+        End If
+    End Sub
+
 End Class
