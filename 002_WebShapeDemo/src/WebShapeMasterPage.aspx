@@ -1,5 +1,4 @@
 <%@ Page Language="vb" AutoEventWireup="false" Inherits="WebShape_Demo.WebShapeDemoPage1" Codebehind="WebShapeMasterPage.aspx.vb" %>
-<%@ Outputcache VaryByParam="None" Duration="120"%> 
 <%@ Register tagprefix="VBT" Namespace="ZalveRix.GraphicalObjects" Assembly="ZalveRixWebShape" %>
 
 <html>
@@ -32,24 +31,22 @@
 			</asp:dropdownlist><br><br>
 			<asp:label id="Label3" runat="server">ShapeType</asp:label><br>
 			<asp:dropdownlist id="ShapeTypeDropDown" runat="server">
-			<asp:listitem Selected="True">BlockArrow</asp:listitem>
-			<asp:listitem>Cross</asp:listitem>
-			<asp:listitem>Diamond</asp:listitem>
-			<asp:listitem>AbsoluteLine</asp:listitem>
-			<asp:listitem>Oval</asp:listitem>
+			<asp:listitem Selected="True">Ellipse</asp:listitem>
+			<asp:listitem>Rectangle</asp:listitem>
+			<asp:listitem>Line</asp:listitem>
 			<asp:listitem>Polygon</asp:listitem>
-			<asp:listitem>RectangleFourWayArrow</asp:listitem>
-			<asp:listitem>RectangleCornerDoubleup</asp:listitem>
-			<asp:listitem>RectangleTwoWayArrow</asp:listitem>
-			<asp:listitem>Ring</asp:listitem>
+			<asp:listitem>ZalveRixLine</asp:listitem>
 			</asp:dropdownlist><br><br>
 			<big>
 			<asp:label id="Label4" runat="server">Fill Effect</asp:label></big><br>
 			<asp:dropdownlist id="FillEffectDropDown" runat="server">
-			<asp:listitem Selected="True">Gradient</asp:listitem>
-			<asp:listitem>Hatched</asp:listitem>
-			<asp:listitem>Solid</asp:listitem>
+			<asp:listitem Selected="True">Solid</asp:listitem>
 			<asp:listitem>Texture</asp:listitem>
+			<asp:listitem>LinearGradient</asp:listitem>
+			<asp:listitem>PathGradient_Rectangle</asp:listitem>
+			<asp:listitem>PathGradient_Ellipse</asp:listitem>
+			<asp:listitem>PathGradient_Arc</asp:listitem>
+			<asp:listitem>Hatch</asp:listitem>
 			</asp:dropdownlist><br><br>
 			<asp:label id="Label5" runat="server">Fill Color 1</asp:label><br>
 			<asp:dropdownlist id="FillColor1DropDown" runat="server">
@@ -83,31 +80,27 @@
 			</asp:dropdownlist><br><br>
 			<asp:label id="Label8" runat="server">Line Angle Type</asp:label><br>
 			<asp:dropdownlist id="LineAngleDropDown" runat="server">
-			<asp:listitem>None</asp:listitem>
-			<asp:listitem>BuggyWhip</asp:listitem>
-			<asp:listitem>Curve</asp:listitem>
-			<asp:listitem>Downward</asp:listitem>
-			<asp:listitem>IncreasingUpward</asp:listitem>
-			<asp:listitem selected="true">Upward</asp:listitem>
-			<asp:listitem>VariableOneFull</asp:listitem>
-			<asp:listitem>VariableOneHalf</asp:listitem>
-			<asp:listitem>HorizontalAngle</asp:listitem>
+			<asp:listitem>AngledDown</asp:listitem>
+			<asp:listitem Selected="True">AngledUp</asp:listitem>
+			<asp:listitem>Vertical</asp:listitem>
+			<asp:listitem>Horizontal</asp:listitem>
 			</asp:dropdownlist><br><br>
 			<asp:label id="Label9" runat="server">ZalveRix Line Cap</asp:label><br>
 			<asp:dropdownlist id="ZalveRixLineCapDropDown" runat="server">
-			<asp:listitem Selected="True">None</asp:listitem>
-			<asp:listitem>Arrow</asp:listitem>
-			<asp:listitem>Arrowhead</asp:listitem>
-			<asp:listitem>Diamond</asp:listitem>
-			<asp:listitem>Ring</asp:listitem>
-			<asp:listitem>Square</asp:listitem>
+			<asp:listitem Selected="True">Flat</asp:listitem>
+			<asp:listitem>SolidHead</asp:listitem>
+			<asp:listitem>SolidTail</asp:listitem>
 			</asp:dropdownlist><br><br>
 			<asp:label id="Label10" runat="server">Polygon # of Sides</asp:label><br>
 			<asp:dropdownlist id="PolyNumSidesDropDown" runat="server">
+			<asp:listitem>3</asp:listitem>
+			<asp:listitem>4</asp:listitem>
 			<asp:listitem Selected="True">5</asp:listitem>
 			<asp:listitem>6</asp:listitem>
 			<asp:listitem>7</asp:listitem>
 			<asp:listitem>8</asp:listitem>
+			<asp:listitem>9</asp:listitem>
+			<asp:listitem>10</asp:listitem>
 			</asp:dropdownlist></p></p>
 			<PRE>
 			
@@ -136,7 +129,7 @@
 			<hr>
 			<p>
 				<asp:label id="Label11" runat="server">Streamed</asp:label><BR>
-				<asp:image id="Image1" runat="server" ImageUrl="./WebShapeStreamerTest.aspx"></asp:image></p>
+				<asp:image id="Image1" runat="server" ImageUrl="./streaming.aspx"></asp:image></p>
 			<P>&nbsp;</P>
 	   </td>
     </tr>

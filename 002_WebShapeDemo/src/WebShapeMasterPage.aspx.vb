@@ -89,7 +89,7 @@ Public Class WebShapeDemoPage1
         End With
 
         ' Server.Transfer ends the current request, so statements placed after it do not run.
-        Server.Transfer("WebShapeDemoPage1.aspx")
+        Server.Transfer("WebShapeMasterPage.aspx")
 
 
     End Sub

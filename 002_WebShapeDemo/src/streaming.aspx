@@ -9,7 +9,7 @@
 	</head>
 	<body>
 		<form id="streaming" method="post" runat="server">
-			<VBT:WebShape id="streamedShape" runat="server" ShapeTypeDemo="true" style=" BORDER-RIGHT: black 1px solid; BORDER-TOP: black 1px solid; Z-INDEX: 101; BORDER-LEFT: black 1px solid; WIDTH: 100%; BORDER-BOTTOM: black 1px solid; HEIGHT: 100%"></VBT:WebShape>
+			<VBT:WebShape id="streamedShape" runat="server" ShapeTypeDemo="true" FileOrStreaming="Streaming" style=" BORDER-RIGHT: black 1px solid; BORDER-TOP: black 1px solid; Z-INDEX: 101; BORDER-LEFT: black 1px solid; WIDTH: 100%; BORDER-BOTTOM: black 1px solid; HEIGHT: 100%"></VBT:WebShape>
 		</form>
 	</body>
 </html>
