@@ -10,7 +10,7 @@ Friend Module Ui
         AddHandler waiter.Tick,
             Sub()
                 For Each shown As Form In Application.OpenForms
-                    If shown.Visible AndAlso shown.Text = title Then
+                    If shown.Visible AndAlso shown.IsHandleCreated AndAlso shown.Text = title Then
                         waiter.Stop()
                         ' Run from the message queue, not inside the timer's tick.
                         shown.BeginInvoke(reply, shown)

@@ -310,6 +310,8 @@ Public Class HelpViewer
             End If
 
             If foundLoc >= 0 Then
+                ' Mono's Find does not select the match as Windows' does, so it is selected here.
+                Me.TopicText.Select(foundLoc, searchStr.Length)
                 ' The start point is recorded only on the first hit of a cycle. The wrapped search
                 ' stops there, so going past it gives "No more instances found."
                 If startSearchLoc < 0 Then
