@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The help viewer, opened as the editors open it.
 ''' </summary>

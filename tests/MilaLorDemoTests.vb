@@ -1,5 +1,3 @@
-Imports MilaLor_Demo
-
 Public Class MilaLorDemoTests
 
     Private Function LoadedDemo() As MilaLorDemo

@@ -1,6 +1,3 @@
-Imports System.ComponentModel.Design
-Imports System.IO
-
 ''' <summary>
 ''' The Shape's Edit verb on a design surface, which does Visual Studio's part of the host.
 ''' </summary>

@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.Net
-Imports System.Net.Http
-Imports System.Net.Sockets
-
 ''' <summary>
 ''' The demo site under Apache with mod_mono, as the README starts it, on a free loopback port: a
 ''' copy of the built site (with the test pages of tests/site) in a folder that www-data may write.

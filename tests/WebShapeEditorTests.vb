@@ -1,5 +1,3 @@
-Imports WebShapeEditor = ZalveRix.GraphicalObjects.ShapeEditor
-
 ''' <summary>
 ''' The Web Shape Editor dialog, opened modally and answered through its controls.
 ''' </summary>

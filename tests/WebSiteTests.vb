@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Net.Http
-Imports System.Text.RegularExpressions
-
 ''' <summary>
 ''' The demo site's pages and WebShape's run-time rules, through Apache with mod_mono.
 ''' </summary>
