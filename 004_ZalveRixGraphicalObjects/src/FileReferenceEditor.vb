@@ -115,8 +115,7 @@ Public Class FileReferenceEditor
             ' A relative file reference or an http reference.
             errProv.SetError(FileRefText, "")
         Else
-            errProv.SetError(FileRefText, "The file reference must be either empty, " & _
-                                           "an http address, or a relative path and file.")
+            errProv.SetError(FileRefText, c_fileRefError)
         End If
 
     End Sub
@@ -124,6 +123,9 @@ Public Class FileReferenceEditor
     ''' <summary>
     ''' A file reference is empty, an http address, or a relative path and file.
     ''' </summary>
+    Friend Const c_fileRefError As String = "The file reference must be either empty, " & _
+                                            "an http address, or a relative path and file."
+
     Friend Shared Function IsFileReference(ByVal fileRef As String) As Boolean
         Return fileRef = "" OrElse fileRef.IndexOf("http:") = 0 OrElse fileRef.IndexOf(":") = -1
     End Function
