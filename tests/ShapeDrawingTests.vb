@@ -28,11 +28,11 @@ Public Class ShapeDrawingTests
 
     <Fact>
     Public Sub TransparencyLowersTheFillsAlpha()
-        Using ellipse As Shape = NewShape(Shape.VbShapeEnum.Rectangle)
-            ellipse.Filled = True
-            ellipse.FillColor1 = Color.Blue
-            ellipse.FillTransparency1 = 100
-            Assert.InRange(CInt(Drawn(ellipse).GetPixel(50, 50).A), 90, 110)
+        Using rectangle As Shape = NewShape(Shape.VbShapeEnum.Rectangle)
+            rectangle.Filled = True
+            rectangle.FillColor1 = Color.Blue
+            rectangle.FillTransparency1 = 100
+            Assert.InRange(CInt(Drawn(rectangle).GetPixel(50, 50).A), 90, 110)
         End Using
     End Sub
 
