@@ -47,6 +47,7 @@ Public Class MilaLorDemoTests
             Assert.Contains(demo.Shape1.ShapeType.ToString(), demo.ShapeTypeCombo.Items.Cast(Of String)())
             Assert.Contains(demo.Shape1.FillEffect.ToString(), demo.FillEffectCombo.Items.Cast(Of String)())
             Assert.InRange(demo.Shape1.BorderWidth, 1, 30)
+            Assert.Equal(255, {demo.Shape1.FillColor1.A, demo.Shape1.BorderColor1.A}.Min())
             demo.RandomDemoBtn.PerformClick()
             Assert.False(demo.Timer1.Enabled)
         End Using

@@ -61,6 +61,8 @@ Partial Class MilaLorDemo
             ' texture.
             Dim stream As System.IO.Stream = Me.GetType().Assembly.GetManifestResourceStream(TEXTURE_NAME)
             Me.Shape1.FillTextureImage = Image.FromStream(stream)
+            ' The first decode read the stream to its end, so the second starts it over.
+            stream.Position = 0
             Me.Shape2.FillTextureImage = Image.FromStream(stream)
 
         Catch ex As Exception
@@ -246,11 +248,11 @@ Partial Class MilaLorDemo
         Me.Shape1.Filled = Rnd() > 0.3
 
         ' define random color for brush and pen
-        ' -- note: max random value is 16,777,215
+        ' -- note: max random value is 16,777,215; the alpha of 255 makes the color opaque
         Dim randomColor As Color
-        randomColor = Color.FromArgb(CInt(16777215 * Rnd()))
+        randomColor = Color.FromArgb(255, Color.FromArgb(CInt(16777215 * Rnd())))
         Me.Shape1.FillColor1 = randomColor
-        randomColor = Color.FromArgb(CInt(16777215 * Rnd()))
+        randomColor = Color.FromArgb(255, Color.FromArgb(CInt(16777215 * Rnd())))
         Me.Shape1.BorderColor1 = randomColor
 
 
