@@ -92,6 +92,9 @@ Public Class HelpViewerTests
 
         Dim imageViewer As HelpImageViewer = Application.OpenForms.OfType(Of HelpImageViewer)().Single()
         Assert.Equal(New Size(16, 16), imageViewer.PictureBox1.Image.Size)
+        ' Centred on the help viewer, which is wider and taller.
+        Assert.InRange(imageViewer.Left, viewer.Left, viewer.Left + viewer.Width \ 2)
+        Assert.InRange(imageViewer.Top, viewer.Top, viewer.Top + viewer.Height \ 2)
     End Sub
 
     <Fact>

@@ -23,6 +23,7 @@ Public Class HelpImageViewer
         If useDefaultLoc Then
             Me.StartPosition = FormStartPosition.WindowsDefaultLocation
         Else
+            Me.StartPosition = FormStartPosition.Manual
             ' Example: a parent at Left 100, Width 800, with this form 400 wide gives 100 + 400 -
             ' 200 = 300.
             Me.Left = parentForm.Left + parentForm.Width / 2 - Me.Width / 2

@@ -54,6 +54,7 @@ Public Class HelpViewer
         If ppvDialog.ShowDialog() = DialogResult.OK Then
             PrintDocument1.Print()
         End If
+        ppvDialog.Dispose()
 
     End Sub
 
@@ -97,7 +98,10 @@ Public Class HelpViewer
         End If
         Try
             ImageStream = Me.GetType().Assembly.GetManifestResourceStream(sImageName)
-            bmp = New Bitmap(ImageStream)
+            ' The bitmap is a copy, so it no longer needs the stream, which is closed below.
+            Using loaded As New Bitmap(ImageStream)
+                bmp = New Bitmap(loaded)
+            End Using
             With c_helpImageViewer.PictureBox1
                 ' The box is anchored top-left while it is being sized, so the form's layout does
                 ' not change it. All four anchors are set once the client size matches.
@@ -209,6 +213,7 @@ Public Class HelpViewer
             Try
                 Dim topicStream As System.IO.Stream = Me.GetType().Assembly.GetManifestResourceStream(curTopic)
                 TopicText.LoadFile(topicStream, RichTextBoxStreamType.RichText)
+                topicStream.Close()
             Catch
                 ' A missing resource or unreadable RTF shows this text instead of an error.
                 TopicText.Text = "Topic unavailable."

@@ -108,6 +108,7 @@ Partial Friend Class ShapeEditor
             SetTexture(Image.FromFile(fileDlg.FileName))
             c_textureBoxId.Text = IO.Path.GetFileName(fileDlg.FileName)
         End If
+        fileDlg.Dispose()
     End Sub
 
     Private Sub ClearImageMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearImageMenuItem.Click

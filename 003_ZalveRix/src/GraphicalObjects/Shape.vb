@@ -812,7 +812,7 @@ Namespace GraphicalObjects
                         ' the thickness is set here. Setting Width raises Resize and causes
                         ' another paint. Example: Horizontal, bWidth 4, caps at both ends, Width
                         ' 200 gives length 184 and Height 8.
-                        lineLength = Me.Height - 4 * bWidth
+                        lineLength = Math.Max(1, Me.Height - 4 * bWidth)
                         Me.Width = Math.Max(1, 2 * bWidth)
                     ElseIf startCap <> ZalveRixLineCapEnum.Flat OrElse endCap <> ZalveRixLineCapEnum.Flat Then
                         lineLength = Math.Max(1, Me.Height - 2 * bWidth)
@@ -915,6 +915,7 @@ Namespace GraphicalObjects
 
             lineGraphicsPath.AddLine(lineCoordinates(0), lineCoordinates(1))
             lineGraphicsPath.Widen(regionPen)
+            regionPen.Dispose()
 
             Return lineGraphicsPath
         End Function
@@ -983,22 +984,28 @@ Namespace GraphicalObjects
                     polygonPoints = GetPolygonCoordinates(rec, True)
                     shapeControlID.AddPolygon(polygonPoints)
                 Case VbShapeEnum.Line
+                    shapeControlID.Dispose()
                     shapeControlID = GetLineGraphicsPath(bWidth)
                 Case VbShapeEnum.ZalveRixLine
                     ' This seems to work for internal control resizing
+                    shapeControlID.Dispose()
                     shapeControlID = GetZalveRixLineGraphicsPath(bWidth, rec)
 
             End Select
 
 
-            ' The region is rebuilt from the outline on every paint. Because tempRegion is a new
-            ' object, the reference test below passes each time. The control's Region sets which
-            ' pixels it paints and which mouse clicks it receives, so clicks outside the outline
-            ' go to whatever lies underneath.
+            ' The region is rebuilt from the outline on every paint, but it replaces the control's
+            ' Region only when the outline has changed: setting Region redraws the control, which
+            ' would paint again. The control's Region sets which pixels it paints and which mouse
+            ' clicks it receives, so clicks outside the outline go to whatever lies underneath.
             tempRegion = New Region(shapeControlID)
 
-            If DirectCast(tempRegion, Object) IsNot DirectCast(MyBase.Region, Object) Then
-                MyBase.Region = New Region(shapeControlID)
+            If MyBase.Region Is Nothing OrElse Not tempRegion.GetRegionData().Data.SequenceEqual(MyBase.Region.GetRegionData().Data) Then
+                Dim oldRegion As Region = MyBase.Region
+                MyBase.Region = tempRegion
+                If oldRegion IsNot Nothing Then oldRegion.Dispose()
+            Else
+                tempRegion.Dispose()
             End If
 
             'Move it and reduce the size to properly draw the outline
@@ -1052,6 +1059,7 @@ Namespace GraphicalObjects
 
             If bWidth > 0 Then
                 'Set the border brush
+                If shapeBrush IsNot Nothing Then shapeBrush.Dispose()
                 shapeBrush = GetBrush("border", rec, graphicID)
                 borderPen = New Pen(shapeBrush, BorderWidth)
                 borderPen.DashStyle = BorderDashStyle

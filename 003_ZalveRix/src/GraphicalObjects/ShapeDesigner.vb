@@ -192,6 +192,7 @@ Namespace GraphicalObjects
 
                 End With
             End If
+            _shapeEditor.Dispose()
 
         End Sub
 
