@@ -27,9 +27,10 @@ Public Class WebSiteTests
 
     <Fact>
     Public Sub TheFirstVisitWritesTheDemoShapeAndShowsItsSettings()
-        Using browser As HttpClient = host.Browser()
+        Using browser As HttpClient = host.Browser(), streamFirst As HttpClient = host.Browser()
             Dim page As String = browser.GetStringAsync("WebShapeMasterPage.aspx").Result
 
+            Assert.True(streamFirst.GetAsync("streaming.aspx").Result.IsSuccessStatusCode)
             Assert.Matches("<img id=""DemoShape""[^>]*src=""DemoShape.Jpeg\?", page)
             Assert.Equal("Ellipse", Selected(page, "ShapeTypeDropDown"))
             Assert.Equal("False", Selected(page, "FilledDropDown"))
@@ -103,13 +104,24 @@ Public Class WebSiteTests
             File.Delete(Path.Combine(host.Site, "images", "Rule.Png"))
             Rules(third, "Red", "Never", folder:="images")
             Assert.Equal(Color.Red.ToArgb(), Written("images/Rule.Png").GetPixel(50, 50).ToArgb())
+
+            ' A page in a subfolder links the file that it wrote under the application's folder.
+            Directory.CreateDirectory(Path.Combine(host.Site, "sub"))
+            File.Copy(Path.Combine(host.Site, "Rules.aspx"), Path.Combine(host.Site, "sub", "Rules.aspx"), True)
+            page = first.GetStringAsync("sub/Rules.aspx?fill=Red&overwrite=Always&mode=File&background=Color&dir=images").Result
+            Dim link As String = Regex.Match(page, "<img[^>]* src=""([^""?]*)").Groups(1).Value
+            Assert.Equal(New Uri(New Uri(host.Address), "images/Rule.Png"), New Uri(New Uri(New Uri(host.Address), "sub/"), link))
         End Using
     End Sub
 
     <Fact>
     Public Sub StreamingSendsTheImageAndTheBackgroundStyleFillsAroundTheShape()
         Using browser As HttpClient = host.Browser()
-            Using streamed As New Bitmap(Rules(browser, "Red", "Always", "Streaming").Content.ReadAsStreamAsync().Result)
+            Dim response As HttpResponseMessage = Rules(browser, "Red", "Always", "Streaming")
+            Dim body As Byte() = response.Content.ReadAsByteArrayAsync().Result
+            Assert.Equal("image/png", response.Content.Headers.ContentType.MediaType)
+            Assert.DoesNotContain("<html>", Text.Encoding.ASCII.GetString(body))
+            Using streamed As New Bitmap(New MemoryStream(body))
                 Assert.Equal(Color.Red.ToArgb(), streamed.GetPixel(50, 50).ToArgb())
                 Assert.Equal(Color.Blue.ToArgb(), streamed.GetPixel(0, 0).ToArgb())
             End Using

@@ -61,9 +61,8 @@ Public Class WebShapeMasterPage
 
     Protected Property DemoFillColor1() As Color
         Get
-            ' DirectCast needs the stored object to be a boxed Color; the setter always stores
-            ' one.
-            Return DirectCast(Session("WS_DemoFillColor1"), Color)
+            ' A missing key, before any page has stored the colours, reads as Color.Empty.
+            Return CType(Session("WS_DemoFillColor1"), Color)
 
         End Get
         Set(ByVal Value As Color)
@@ -73,7 +72,7 @@ Public Class WebShapeMasterPage
 
     Protected Property DemoFillColor2() As Color
         Get
-            Return DirectCast(Session("WS_DemoFillColor2"), Color)
+            Return CType(Session("WS_DemoFillColor2"), Color)
 
         End Get
         Set(ByVal Value As Color)

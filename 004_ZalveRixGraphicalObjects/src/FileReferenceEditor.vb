@@ -70,6 +70,7 @@ Public Class FileReferenceEditor
             End If
 
         End With
+        fileDlg.Dispose()
 
     End Sub
 

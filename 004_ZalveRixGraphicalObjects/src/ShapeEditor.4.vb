@@ -309,6 +309,7 @@ Partial Friend Class ShapeEditor
         If colorEditor.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             SetColor(c_colorLabelId, colorEditor.CurrentColor)
         End If
+        colorEditor.Dispose()
     End Sub
 
     Private Sub SetToColorTransparentMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetToColorTransparentMenuItem.Click

@@ -32,6 +32,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
     Const c_BackgroundStyle As BackgroundStyleEnum = BackgroundStyleEnum.Color
 
     Const c_OverwriteFile As OverwriteEnum = OverwriteEnum.Always
+    Shared ReadOnly c_imageFileLock As New Object
     ''' <summary>
     ''' ImageFormat and Color cannot be Visual Basic constants, so these defaults are fields.
     ''' </summary>
@@ -181,7 +182,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                 rec = recID
             Case VbShapeEnum.ZalveRixLine
                 ' Called for the same resizing side effect. The returned path is not used here.
-                GetZalveRixLineGraphicsPath(bWidth, rec)
+                GetZalveRixLineGraphicsPath(bWidth, rec).Dispose()
                 'cWidth and CHeight are now = control width and height since they were reassigned
                 'if the line cap is of type flat then Control width = line width
                 'Solid head and tail caps already include width; fx width property
@@ -204,6 +205,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
             Try
                 Dim bgImage As New Bitmap(GetImageFile("background"))
                 newImage = New Bitmap(CType(bgImage, System.Drawing.Image), cWidth, cHeight)
+                bgImage.Dispose()
             Catch
                 'use color instead
                 newImage = New Bitmap(cWidth, cHeight)
@@ -220,7 +222,9 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
         If Me.BackgroundStyle = BackgroundStyleEnum.Color Then
             ' The background covers the whole control rectangle, before any shrinking for the
             ' border.
-            g.FillRectangle(New SolidBrush(Me.BackgroundColor), rec)
+            Using backgroundBrush As New SolidBrush(Me.BackgroundColor)
+                g.FillRectangle(backgroundBrush, rec)
+            End Using
         End If
 
         g.SmoothingMode = Smoothing
@@ -308,6 +312,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
         If bWidth > 0 Then
             ' A BorderThickness of 0 skips this block entirely. Line and ZalveRixLine are drawn
             ' only here, so with 0 they leave nothing but the background.
+            If Not IsNothing(shapeBrush) Then shapeBrush.Dispose()
             shapeBrush = GetBrush("border", rec, g)
 
             'create pen here so that DrawRectangle can be used for some shapes
@@ -341,7 +346,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                     g.DrawLine(borderPen, lineID(0), lineID(1))
                 Case VbShapeEnum.ZalveRixLine
 
-                    Dim graphicPath As Drawing2D.GraphicsPath = New GraphicsPath()
+                    Dim graphicPath As Drawing2D.GraphicsPath
                     graphicPath = GetZalveRixLineGraphicsPath(bWidth, rec)
 
                     ' The ZalveRixLine outline is filled with the border brush rather than
@@ -371,26 +376,34 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                Not fileExists _
             Then
 
-                newImage.Save(imageFile, Me.ImageFileFormat)
+                ' Pages rendered at the same time write the shared file one after another.
+                SyncLock c_imageFileLock
+                    newImage.Save(imageFile, Me.ImageFileFormat)
+                End SyncLock
                 Written = True
             End If
 
             ' Every case except Never adds the time of day as a query string, so the browser
             ' fetches the file again whenever it may have been rewritten. Never keeps a stable
-            ' URL, except on a forced refresh.
+            ' URL, except on a forced refresh. The URL starts at the application's folder, where
+            ' the file is, whatever folder the page is in.
             If (ow = OverwriteEnum.Never) And Not forceWrite Then
 
-                Me.ImageUrl = imageFileNameRelative
+                Me.ImageUrl = ResolveClientUrl("~/" & imageFileNameRelative)
             Else
-                Me.ImageUrl = imageFileNameRelative & "?" & Now.TimeOfDay.ToString
+                Me.ImageUrl = ResolveClientUrl("~/" & imageFileNameRelative) & "?" & Now.TimeOfDay.ToString
             End If
         Else
             'save file by writing directly to the response buffer
             Dim memoryStream As New MemoryStream()
-            ' When streaming, no file is written and ImageUrl is not set. The encoded bytes go
-            ' into the same response as the page, ahead of any markup rendered after PreRender.
+            ' When streaming, no file is written and ImageUrl is not set: the response is the
+            ' encoded image alone, and the page's markup rendered after PreRender is not sent.
+            Page.Response.Clear()
+            Page.Response.ContentType = "image/" & LCase(Me.ImageFileFormat.ToString)
             newImage.Save(memoryStream, Me.ImageFileFormat)
             memoryStream.WriteTo(Page.Response.OutputStream)
+            Page.Response.Flush()
+            Page.Response.SuppressContent = True
 
         End If
 
@@ -495,6 +508,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                     textureImage = New Bitmap(textureFileName)
                     If Not IsNothing(textureImage) Then
                         aBrush = New TextureBrush(CType(textureImage, System.Drawing.Image))
+                        textureImage.Dispose()
                     Else
                         aBrush = New SolidBrush(vbColor1)
                     End If
@@ -1475,7 +1489,8 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
     Private Function GetRelativeImageFile(ByVal imageToGet As String) As String
 
         ' The result is ImagesDirectory plus the file name without the physical path. For example,
-        ' "images" and "Shape1.Jpeg" give "images/Shape1.Jpeg", which is used as ImageUrl.
+        ' "images" and "Shape1.Jpeg" give "images/Shape1.Jpeg", which ImageUrl takes from the
+        ' application's folder.
         Dim imageDir As String
 
         imageDir = FormatPath(ImagesDirectory, False, True, True)

@@ -70,8 +70,8 @@ Public Class WebShapeDesigner
             shapeSrc = shape.CreateShape(False, False)
             newWidth = CInt(shape.Width.Value)
             newHeight = CInt(shape.Height.Value)
-            leftpos = shape.Style("LEFT")
-            toppos = shape.Style("TOP")
+            leftpos = Unit.Parse(shape.Style("LEFT")).ToString()
+            toppos = Unit.Parse(shape.Style("TOP")).ToString()
             ' A dimension is reported only when it changed, so the designer persists the size
             ' the rendering chose. An unchanged size raises nothing.
             If oldWidth <> newWidth Then
@@ -82,10 +82,10 @@ Public Class WebShapeDesigner
                 propDesc = propColl.Find("Height", True)
                 RaiseComponentChanged(propDesc, oldHeight, newHeight)
             End If
-            ' Position values are inserted as stored, with px appended. For example, LEFT
-            ' "10", TOP "20" and a 120 by 80 shape give "LEFT: 10px; TOP: 20px;width:120px;
-            ' height:80px".
-            Return "<img style='LEFT: " & leftpos & "px; TOP: " & toppos & "px;" & "width:" & CStr(newWidth) & "px; height:" & CStr(newHeight) & "px' src='" & shapeSrc & "'>"
+            ' Position values are inserted with their unit, px when stored without one. For
+            ' example, LEFT "10", TOP "20px" and a 120 by 80 shape give "LEFT: 10px; TOP: 20px;
+            ' width:120px; height:80px".
+            Return "<img style='LEFT: " & leftpos & "; TOP: " & toppos & ";" & "width:" & CStr(newWidth) & "px; height:" & CStr(newHeight) & "px' src='" & shapeSrc & "'>"
         End If
     End Function
 
@@ -323,6 +323,7 @@ Public Class WebShapeDesigner
 
             End With
         End If
+        shapeEd.Dispose()
     End Sub
 
     ' Handle the Refresh Shape verb.

@@ -17,6 +17,7 @@ Class ZalveRixFileReferenceEditor
         If editorService.ShowDialog(freDlg) = DialogResult.OK Then
             value = freDlg.FileReference
         End If
+        freDlg.Dispose()
 
         Return value
     End Function
