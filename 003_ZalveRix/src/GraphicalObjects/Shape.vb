@@ -367,7 +367,7 @@ Namespace GraphicalObjects
         ''' Round 3 when straight and 2 when angled.
         ''' </summary>
         Private Function GetOffset(ByVal capType As Drawing2D.LineCap, ByVal angleType As LineAngleEnum, _
-                                    ByVal bWidth As Integer, Optional ByVal angle As Double = 0.7853981633974483) As Integer
+                                    ByVal bWidth As Integer, Optional ByVal angle As Double = Math.PI / 4) As Integer
 
             Dim offset As Integer = 0
 
@@ -376,7 +376,7 @@ Namespace GraphicalObjects
                     ' Between the two bounds the arrow offset is negative, which pushes the ends
                     ' outward instead of pulling them in.
                     If angleType = LineAngleEnum.AngledUp OrElse angleType = LineAngleEnum.AngledDown Then
-                        If angle > 1.0471975511965976 OrElse angle < 0.5235987755982988 Then
+                        If angle > Math.PI / 3 OrElse angle < Math.PI / 6 Then
                             offset = bWidth / 3
                         Else
                             offset = -CInt(bWidth / 3)
@@ -512,16 +512,16 @@ Namespace GraphicalObjects
 
             If angleTypeTemp = LineAngleEnum.Horizontal OrElse _
                     angleTypeTemp = LineAngleEnum.Vertical Then
-                Dim tempVar As Integer = Math.Max(3, (2 * offset))
+                Dim thickness As Integer = Math.Max(3, (2 * offset))
                 If angleTypeTemp = LineAngleEnum.Horizontal Then
                     'Horizontal line
-                    If Me.Height <> tempVar Then
-                        Me.Height = Math.Max(1, tempVar)
+                    If Me.Height <> thickness Then
+                        Me.Height = Math.Max(1, thickness)
                     End If
                 Else
                     'Vertical line
-                    If Me.Width <> tempVar Then
-                        Me.Width = Math.Max(1, tempVar)
+                    If Me.Width <> thickness Then
+                        Me.Width = Math.Max(1, thickness)
                     End If
                 End If
             End If
@@ -595,9 +595,9 @@ Namespace GraphicalObjects
         ''' Height and Width are set one after the other, and each change raises Resize.
         ''' </summary>
         Private Sub MakeControlSquare()
-            Dim tempVar As Integer = Math.Max(Me.Height, Me.Width)
-            Me.Height = tempVar
-            Me.Width = tempVar
+            Dim side As Integer = Math.Max(Me.Height, Me.Width)
+            Me.Height = side
+            Me.Width = side
         End Sub
 
         ''' <summary>
@@ -1347,7 +1347,7 @@ Namespace GraphicalObjects
             End Get
             Set(ByVal Value As Image)
 
-                If DirectCast(Value, Object) IsNot DirectCast(c_borderTextureImage, Object) Then
+                If Value IsNot c_borderTextureImage Then
                     c_borderTextureImage = Value
 
                     ' A new image only forces a repaint while Texture is the border effect.
@@ -1531,7 +1531,7 @@ Namespace GraphicalObjects
                 Return c_fillTextureImage
             End Get
             Set(ByVal Value As Image)
-                If DirectCast(Value, Object) IsNot DirectCast(c_fillTextureImage, Object) Then
+                If Value IsNot c_fillTextureImage Then
                     c_fillTextureImage = Value
                     If FillEffect = BrushTypeEnum.Texture And Filled = True Then
                         UpdateShape()
