@@ -148,9 +148,6 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
         Dim cWidth As Integer
         Dim cHeight As Integer
 
-        Dim m As Matrix = New Matrix()
-        Dim p As Point = New Point(0, 0)
-
         imageFile = GetImageFile("shape")
         imageFileNameRelative = GetRelativeImageFile("shape")
         'Assigned below in case shape is a line
@@ -204,7 +201,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
             ' same size is used instead. A loaded image is stretched to the control size.
             Try
                 Dim bgImage As New Bitmap(GetImageFile("background"))
-                newImage = New Bitmap(CType(bgImage, System.Drawing.Image), cWidth, cHeight)
+                newImage = New Bitmap(bgImage, cWidth, cHeight)
                 bgImage.Dispose()
             Catch
                 'use color instead
@@ -331,13 +328,8 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                     If Not Filled Then polyPoints = GetPolygonCoordinates(rec, False)
                     g.DrawPolygon(borderPen, polyPoints)
                 Case VbShapeEnum.Line
-                    Dim myEndCap As LineCap
-                    Dim myStartCap As LineCap
-
-                    myStartCap = CType(Me.LineCapStart, LineCap)
-                    myEndCap = CType(Me.LineCapEnd, LineCap)
-                    borderPen.StartCap = myStartCap
-                    borderPen.EndCap = myEndCap
+                    borderPen.StartCap = Me.LineCapStart
+                    borderPen.EndCap = Me.LineCapEnd
                     Dim lineID() As Point
                     ' This is the second call. The control was already resized at the top of this
                     ' method, so these points fit the bitmap.
@@ -411,7 +403,6 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
         newImage.Dispose()
         If Not IsNothing(g) Then g.Dispose()
         If Not IsNothing(shapeBrush) Then shapeBrush.Dispose()
-        If Not IsNothing(m) Then m.Dispose()
 
         ' The physical path is returned even when streaming, where no file exists at it.
         Return imageFile
@@ -507,7 +498,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                 Try
                     textureImage = New Bitmap(textureFileName)
                     If Not IsNothing(textureImage) Then
-                        aBrush = New TextureBrush(CType(textureImage, System.Drawing.Image))
+                        aBrush = New TextureBrush(textureImage)
                         textureImage.Dispose()
                     Else
                         aBrush = New SolidBrush(vbColor1)
@@ -577,14 +568,10 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                 End Select
 
                 Dim pgbTemp As New PathGradientBrush(graphicPath)
-                Dim aColorArray() As Color
                 pgbTemp.CenterColor = vbColor1
                 ' A single surround colour is used for every point on the boundary, so the
                 ' gradient runs from vbColor1 at the centre to vbColor2 all round the edge.
-                Dim cTemp(0) As Color
-                cTemp(0) = vbColor2
-                aColorArray = cTemp
-                pgbTemp.SurroundColors = aColorArray
+                pgbTemp.SurroundColors = New Color() {vbColor2}
                 aBrush = pgbTemp
                 graphicPath.Dispose()
 
@@ -936,15 +923,15 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
 
     'To ensure the polygon does not get deformed, make the objects size equal
     Private Sub MakeControlSquare()
-        Dim v1 As Integer
-        Dim v2 As Integer
-        Dim v3 As Integer
+        Dim controlWidth As Integer
+        Dim controlHeight As Integer
+        Dim side As Integer
 
-        v1 = CInt(Me.Width.Value)
-        v2 = CInt(Me.Height.Value)
-        v3 = Math.Max(v1, v2)
-        Me.Width = Unit.Pixel(v3)
-        Me.Height = Unit.Pixel(v3)
+        controlWidth = CInt(Me.Width.Value)
+        controlHeight = CInt(Me.Height.Value)
+        side = Math.Max(controlWidth, controlHeight)
+        Me.Width = Unit.Pixel(side)
+        Me.Height = Unit.Pixel(side)
     End Sub
 
     ''' <summary>
@@ -1175,7 +1162,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
         Dim vblinePoints() As PointF
         Dim vbStartCap As ZalveRixLineCapEnum
         Dim vbEndCap As ZalveRixLineCapEnum
-        Dim lunghezza As Single
+        Dim lineAngle As Single
         Dim lineLength As Integer
         Dim lineWidth As Integer
         Dim lineX As Integer
@@ -1196,7 +1183,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
 
 
                 valueList = GetLineLengthAndAngle(clientRecID, bWidth, vbStartCap, vbEndCap)
-                lunghezza = valueList(0)
+                lineAngle = valueList(0)
                 lineLength = CInt(valueList(1))
                 vblinePoints = GetLineAsPolygon(vbStartCap, vbEndCap, bWidth, lineLength)
 
@@ -1236,15 +1223,14 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                 ' The polygon is built along +y, and positive angles turn clockwise on screen. The
                 ' 270 degrees turn +y onto +x, and adding the angle from GetLineLengthAndAngle
                 ' tilts the line down to the right. In the AngledUp case, subtracting it tilts the
-                ' line up to the right. lunghezza holds the angle in degrees (valueList(0)), not a
-                ' length.
-                rotationAngle = 270 + lunghezza
+                ' line up to the right.
+                rotationAngle = 270 + lineAngle
             Case LineAngleEnum.AngledUp
 
                 'angled map from lower left corner, not from upper left corner
 
                 valueList = GetLineLengthAndAngle(clientRecID, bWidth, vbStartCap, vbEndCap)
-                lunghezza = valueList(0)
+                lineAngle = valueList(0)
                 lineLength = CInt(valueList(1))
                 vblinePoints = GetLineAsPolygon(vbStartCap, vbEndCap, bWidth, lineLength)
 
@@ -1284,7 +1270,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
                 End If
 
                 'rotate to account for translations; 
-                rotationAngle = 270 - lunghezza
+                rotationAngle = 270 - lineAngle
             Case LineAngleEnum.Vertical
                 'the line is drawn in its default vertical position; the control
                 'width is resized to fit the line and its caps
@@ -2319,7 +2305,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
     Public Property ZalveRixLineCapStart() As ZalveRixLineCapEnum
         Get
             If IsNothing(ViewState("WS_ZalveRixLineCapStart")) Then
-                ViewState("WS_ZalveRixLineCapStart") = c_LineCapStart
+                ViewState("WS_ZalveRixLineCapStart") = c_zalveRixLineCapStart
             End If
             Return CType(ViewState("WS_ZalveRixLineCapStart"), ZalveRixLineCapEnum)
         End Get
@@ -2334,7 +2320,7 @@ Public Class WebShape : Inherits System.Web.UI.WebControls.Image
     Public Property ZalveRixLineCapEnd() As ZalveRixLineCapEnum
         Get
             If IsNothing(ViewState("WS_ZalveRixLineCapEnd")) Then
-                ViewState("WS_ZalveRixLineCapEnd") = c_LineCapEnd
+                ViewState("WS_ZalveRixLineCapEnd") = c_zalveRixLineCapEnd
             End If
             Return CType(ViewState("WS_ZalveRixLineCapEnd"), ZalveRixLineCapEnum)
         End Get
