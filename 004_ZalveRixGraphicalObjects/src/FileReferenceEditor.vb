@@ -110,13 +110,12 @@ Public Class FileReferenceEditor
 
 
         Dim fileRef As String = FileRefText.Text
-        Dim errProv As ErrorProvider = ErrorProvider1
 
         If IsFileReference(fileRef) Then
             ' A relative file reference or an http reference.
-            errProv.SetError(FileRefText, "")
+            ErrorProvider1.SetError(FileRefText, "")
         Else
-            errProv.SetError(FileRefText, c_fileRefError)
+            ErrorProvider1.SetError(FileRefText, c_fileRefError)
         End If
 
     End Sub

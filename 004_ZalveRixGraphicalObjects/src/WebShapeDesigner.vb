@@ -101,7 +101,7 @@ Public Class WebShapeDesigner
 
         ' Every setting is copied into the editor so the dialog opens showing the current
         ' values.
-        With CType(shape, WebShape)
+        With shape
 
             shapeEd.ShapeType = .ShapeType
 
@@ -193,7 +193,7 @@ Public Class WebShapeDesigner
             ' Must run before the first UpdateProperty call. Otherwise the first Edit finds
             ' propColl still Nothing.
             propColl = System.ComponentModel.TypeDescriptor.GetProperties(Me.Component)
-            With DirectCast(shapeEd, ShapeEditor)
+            With shapeEd
                 IsUpdating = True
 
                 ' Each setting is written to the shape and then announced by name. The name
