@@ -160,10 +160,10 @@ Public Class HelpViewer
             ' a path of nodes: Basics, then Loops under it. Each name contains ".rtf" because
             ' GetSortedHelpTopics keeps only those.
             sTempHelpItem = helpItem.Substring(0, helpItem.IndexOf(".rtf"))
-            splitString = sTempHelpItem.Split(CType(".", Char))
+            splitString = sTempHelpItem.Split("."c)
             sTempHelpItem = splitString(splitString.GetLength(0) - 1)
             topLevelNodes = TopicTree.Nodes
-            sNodeTitles = sTempHelpItem.Split(CType("_", Char))
+            sNodeTitles = sTempHelpItem.Split("_"c)
             For Each nodeTitle In sNodeTitles
                 childNode = Nothing
                 ' A title that is already present at this level is reused, so topics with the same
@@ -526,24 +526,22 @@ Public Class HelpViewer
         fr.rcPage = rectPage
 
         Dim res As IntPtr = IntPtr.Zero
-        Dim wpar As IntPtr = IntPtr.Zero
         ' A nonzero wParam makes EM_FORMATRANGE render the text, not just measure it. Zero would
         ' lay out the page but print nothing.
-        Dim lpar As IntPtr = New IntPtr(1)
-        wpar = lpar
+        Dim wpar As IntPtr = New IntPtr(1)
 
-        Dim lres As IntPtr = IntPtr.Zero
+        Dim lpar As IntPtr = IntPtr.Zero
         ' The control reads FORMATRANGE through a pointer, so the structure is copied to unmanaged
         ' memory first. The memory is freed only after SendMessage returns, because the call is
         ' synchronous.
-        lres = Marshal.AllocCoTaskMem(Marshal.SizeOf(fr))
+        lpar = Marshal.AllocCoTaskMem(Marshal.SizeOf(fr))
 
         ' False because the block is freshly allocated and holds no old structure to release.
-        Marshal.StructureToPtr(fr, lres, False)
+        Marshal.StructureToPtr(fr, lpar, False)
         ' Send Windows a message to print.
-        res = SendMessage(TopicText.Handle, EM_FORMATRANGE, wpar, lres)
+        res = SendMessage(TopicText.Handle, EM_FORMATRANGE, wpar, lpar)
 
-        Marshal.FreeCoTaskMem(lres)
+        Marshal.FreeCoTaskMem(lpar)
         ' Tell Windows that we are done with the hDC.
         e.Graphics.ReleaseHdc(hdc)
 
