@@ -227,8 +227,7 @@ Partial Class MilaLorDemo
         ' and Rnd 0.99, Int(5.95) = 5, and 5 - 1 = 4, the last index.
         Dim randomIndex As Integer = CInt(Int(count * Rnd() + 1)) - 1
         Dim key As String = shapeTypeArray(randomIndex)
-        Dim primitiveVal As Integer = CType(Me.shapeTypeTable(key), Integer)
-        shapeType = CType(primitiveVal, ZalveRix.GraphicalObjects.Shape.VbShapeEnum)
+        shapeType = CType(Me.shapeTypeTable(key), ZalveRix.GraphicalObjects.Shape.VbShapeEnum)
         Me.Shape1.ShapeType = shapeType
 
         Me.Shape1.StopPaint()
@@ -267,7 +266,7 @@ Partial Class MilaLorDemo
                 lineAngleType = CType(Me.lineAngleTable(key), ZalveRix.GraphicalObjects.Shape.LineAngleEnum)
                 Me.Shape1.LineAngleType = lineAngleType
 
-                ' for Me Line shape, also randomly define ZalveRixline caps
+                ' for the ZalveRixLine shape, also randomly define ZalveRixLine caps
                 If Me.Shape1.ShapeType = ZalveRix.GraphicalObjects.Shape.VbShapeEnum.ZalveRixLine Then
                     count = Me.zalveRixLineCapTable.Count
                     randomIndex = CInt(Int(count * Rnd() + 1)) - 1
@@ -326,8 +325,8 @@ Partial Class MilaLorDemo
     End Sub
 
     Private Sub FillColorCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FillColor1Combo.SelectedIndexChanged
-        Dim fillCoilor1Text As String = Me.FillColor1Combo.Text
-        Me.Shape2.FillColor1 = CType(Me.fillColorTable.Item(fillCoilor1Text), Color)
+        Dim fillColor1Text As String = Me.FillColor1Combo.Text
+        Me.Shape2.FillColor1 = CType(Me.fillColorTable.Item(fillColor1Text), Color)
     End Sub
 
     Private Sub LineAngleCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LineAngleCombo.SelectedIndexChanged
@@ -336,12 +335,12 @@ Partial Class MilaLorDemo
     End Sub
 
     Private Sub ZalveRixLineCapCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZalveRixLineCapCombo.SelectedIndexChanged
-        Dim zalverixLineCap As ZalveRix.GraphicalObjects.Shape.ZalveRixLineCapEnum
-        Dim zalverixLineText As String = Me.ZalveRixLineCapCombo.Text
-        zalverixLineCap = CType(Me.zalveRixLineCapTable.Item(zalverixLineText), ZalveRix.GraphicalObjects.Shape.ZalveRixLineCapEnum)
+        Dim zalveRixLineCap As ZalveRix.GraphicalObjects.Shape.ZalveRixLineCapEnum
+        Dim zalveRixLineCapText As String = Me.ZalveRixLineCapCombo.Text
+        zalveRixLineCap = CType(Me.zalveRixLineCapTable.Item(zalveRixLineCapText), ZalveRix.GraphicalObjects.Shape.ZalveRixLineCapEnum)
         ' Both ends share the selected cap, as in ChangeShape.
-        Me.Shape2.ZalveRixLineCapEnd = zalverixLineCap
-        Me.Shape2.ZalveRixLineCapStart = zalverixLineCap
+        Me.Shape2.ZalveRixLineCapEnd = zalveRixLineCap
+        Me.Shape2.ZalveRixLineCapStart = zalveRixLineCap
     End Sub
 
     Private Sub PolyNumSidesCombo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PolyNumSidesCombo.SelectedIndexChanged

@@ -69,10 +69,10 @@ Public Class WebShapeDemoPage1
             .LineAngleType = DirectCast(objTemp, GraphicalObjects.WebShape.LineAngleEnum)
 
             txt = ZalveRixLineCapDropDown.SelectedItem.ToString
-            objTemp = System.Enum.Parse(GetType(GraphicalObjects.WebShape.ZalverixLineCapEnum), txt)
+            objTemp = System.Enum.Parse(GetType(GraphicalObjects.WebShape.ZalveRixLineCapEnum), txt)
             ' One list sets both line caps, and only the start cap is saved to the session.
-            .ZalverixLineCapStart = DirectCast(objTemp, GraphicalObjects.WebShape.ZalverixLineCapEnum)
-            .ZalverixLineCapEnd = DirectCast(objTemp, GraphicalObjects.WebShape.ZalverixLineCapEnum)
+            .ZalveRixLineCapStart = DirectCast(objTemp, GraphicalObjects.WebShape.ZalveRixLineCapEnum)
+            .ZalveRixLineCapEnd = DirectCast(objTemp, GraphicalObjects.WebShape.ZalveRixLineCapEnum)
 
             .PolyNumberOfSides = Integer.Parse(PolyNumSidesDropDown.SelectedItem.ToString)
 
@@ -83,7 +83,7 @@ Public Class WebShapeDemoPage1
             DemoFillEffect = .FillEffect
             DemoBorderThickness = .BorderThickness
             DemoLineAngleType = .LineAngleType
-            DemoLineCap = .ZalverixLineCapStart
+            DemoLineCap = .ZalveRixLineCapStart
             DemoPolyNumSides = .PolyNumberOfSides
 
         End With
@@ -103,7 +103,7 @@ Public Class WebShapeDemoPage1
         FillColor2DropDown.SelectedIndex = FillColor2DropDown.Items.IndexOf(New ListItem(GetColorStringFromColor(DemoShape.FillColor2)))
         BorderThicknessDropDown.SelectedIndex = BorderThicknessDropDown.Items.IndexOf(New ListItem(DemoShape.BorderThickness.ToString))
         LineAngleDropDown.SelectedIndex = LineAngleDropDown.Items.IndexOf(New ListItem(DemoShape.LineAngleType.ToString))
-        ZalveRixLineCapDropDown.SelectedIndex = ZalveRixLineCapDropDown.Items.IndexOf(New ListItem(DemoShape.ZalverixLineCapStart.ToString))
+        ZalveRixLineCapDropDown.SelectedIndex = ZalveRixLineCapDropDown.Items.IndexOf(New ListItem(DemoShape.ZalveRixLineCapStart.ToString))
         PolyNumSidesDropDown.SelectedIndex = PolyNumSidesDropDown.Items.IndexOf(New ListItem(DemoShape.PolyNumberOfSides.ToString))
 
     End Sub
@@ -155,7 +155,7 @@ Public Class WebShapeDemoPage1
             DemoPolyNumSides = .PolyNumberOfSides
 
             DemoLineAngleType = .LineAngleType
-            DemoLineCap = .ZalverixLineCapStart
+            DemoLineCap = .ZalveRixLineCapStart
         End With
         InitDone = True
     End Sub

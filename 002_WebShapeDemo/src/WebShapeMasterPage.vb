@@ -23,8 +23,8 @@ Public Class WebShapeMasterPage
             .PolyNumberOfSides = DemoPolyNumSides
 
             .LineAngleType = DemoLineAngleType
-            .ZalverixLineCapStart = DemoLineCap
-            .ZalverixLineCapEnd = DemoLineCap
+            .ZalveRixLineCapStart = DemoLineCap
+            .ZalveRixLineCapEnd = DemoLineCap
         End With
     End Sub
 
@@ -111,11 +111,11 @@ Public Class WebShapeMasterPage
     End Property
 
 
-    Protected Property DemoLineCap() As WebShape.ZalverixLineCapEnum
+    Protected Property DemoLineCap() As WebShape.ZalveRixLineCapEnum
         Get
-            Return CType(Session("WS_DemoLineCap"), WebShape.ZalverixLineCapEnum)
+            Return CType(Session("WS_DemoLineCap"), WebShape.ZalveRixLineCapEnum)
         End Get
-        Set(ByVal Value As WebShape.ZalverixLineCapEnum)
+        Set(ByVal Value As WebShape.ZalveRixLineCapEnum)
             Session("WS_DemoLineCap") = Value
         End Set
     End Property
