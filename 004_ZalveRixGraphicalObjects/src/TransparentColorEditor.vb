@@ -103,9 +103,7 @@ Public Class TransparentColorEditor
     'This method will show the help file
     Private Sub ShowFormHelp()
 
-        Dim HelpString As String = "Transparent Color Editor"
-        Dim HelpForm As Form = Me
-        ShowHelp(HelpString, HelpForm, False)
+        ShowHelp("Transparent Color Editor", Me, False)
 
     End Sub
 

@@ -957,7 +957,6 @@ Namespace GraphicalObjects
             Dim shapeTypeTemp As VbShapeEnum = ShapeType
             Dim shapeControlID As Drawing2D.GraphicsPath
             Dim tempRegion As Region
-            Dim tempMatrix As New Drawing2D.Matrix
             Dim origin As New Point(0, 0)
             Dim polygonPoints() As Point = {origin, origin, origin, origin, origin, origin, origin}
             Dim shapeBrush As Brush
@@ -1110,9 +1109,6 @@ Namespace GraphicalObjects
             End If
             If shapeBrush IsNot Nothing Then
                 shapeBrush.Dispose()
-            End If
-            If tempMatrix IsNot Nothing Then
-                tempMatrix.Dispose()
             End If
 
         End Sub
